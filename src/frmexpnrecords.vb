@@ -80,8 +80,9 @@ Public Class frmexpnrecords
 
     Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles Button2.Click
         ' These strings must match the placeholder Text set in the designer. Otherwise an
-        ' untouched box passes this check and Integer.Parse fails later.
-        If cbmonth.Text = "Select Month" Or year_fee_drop.Text = "Select Year" Then
+        ' untouched box passes this check and Integer.Parse fails later. A year typed into the
+        ' box that is not a whole number is refused here too, for the same reason.
+        If cbmonth.Text = "Select Month" Or year_fee_drop.Text = "Select Year" Or Not Integer.TryParse(year_fee_drop.Text, Nothing) Then
             MessageBox.Show("Please fill the fields.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Else
             Call BindGrid_fill_via_yearmonth()
@@ -170,8 +171,7 @@ Public Class frmexpnrecords
     Private Sub BindGrid_fill_via_yearmonth()
         Dim year_fill As Integer
         Try
-            ' If parsing fails, the message is shown and year_fill stays 0. The query below still
-            ' runs with year 0.
+            ' Button2_Click lets only a whole-number year through, so this parse does not fail.
             year_fill = Integer.Parse(year_fee_drop.Text)
         Catch ex As Exception
             MsgBox(ex.Message)

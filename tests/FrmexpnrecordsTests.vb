@@ -46,6 +46,22 @@ Public Class FrmexpnrecordsTests
         screen.Button2.PerformClick()
     End Sub
 
+    ' Presses Show, closing each message box that it brings up, and gives back their captions.
+    Private Function PressShow(screen As frmexpnrecords) As List(Of String)
+        Dim captions As New List(Of String)
+        Using closer As New Timer With {.Interval = 100}
+            AddHandler closer.Tick, Sub()
+                                        For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal).ToArray()
+                                            captions.Add(box.Text)
+                                            box.Close()
+                                        Next
+                                    End Sub
+            closer.Start()
+            screen.Button2.PerformClick()
+        End Using
+        Return captions
+    End Function
+
     Private Function GridColumn(screen As frmexpnrecords, column As String) As Object()
         Return screen.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells(column).Value).ToArray()
     End Function
@@ -79,6 +95,18 @@ Public Class FrmexpnrecordsTests
             Assert.True(screen.Label4.Visible)
             Assert.True(screen.Label5.Visible)
             Assert.Equal({"2024", "2025"}, screen.year_fee_drop.Items.Cast(Of String)().OrderBy(Function(y) y))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ATypedYearThatIsNotANumberIsRefused()
+        Using screen = ShowScreen()
+            ChooseYear(screen, "2025")
+            screen.cbmonth.SelectedIndex = screen.cbmonth.Items.IndexOf("January")
+            screen.year_fee_drop.Text = "abc"
+            Assert.Equal({"Error"}, PressShow(screen))
+            Assert.Equal(5, screen.DataGridView1.Rows.Count)
+            Assert.False(screen.Label4.Visible)
         End Using
     End Sub
 
