@@ -27,7 +27,6 @@ Public Class frmexpnrecords
 
     Private Sub year_drop_fill()
         Dim query As String = "Select Distinct year_expendature From expendature_records"
-        Dim ghty As String
         Dim connetionString As String
         Dim reader As OleDbDataReader
         connetionString = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=|DataDirectory|\mimenia_data.accdb"
@@ -40,8 +39,7 @@ Public Class frmexpnrecords
                 year_fee_drop.Items.Clear()
                 Do While reader.Read()
                     ' A NULL year_expendature makes CStr throw, which stops the list from filling.
-                    ghty = CStr(reader.Item(0))
-                    year_fee_drop.Items.Add(ghty)
+                    year_fee_drop.Items.Add(CStr(reader.Item(0)))
                 Loop
                 connection.Close()
             End Using
@@ -58,7 +56,6 @@ Public Class frmexpnrecords
         ' by year_drop_fill.
         Dim year_fill As Integer = Integer.Parse(year_fee_drop.Text)
         Dim query As String = "Select Distinct month_expedature From expendature_records where year_expendature=" & year_fill
-        Dim ghty As String
         Dim connetionString As String
         Dim reader As OleDbDataReader
         connetionString = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=|DataDirectory|\mimenia_data.accdb"
@@ -70,8 +67,7 @@ Public Class frmexpnrecords
                 cbmonth.Items.Clear()
                 reader = cmd.ExecuteReader()
                 Do While reader.Read()
-                    ghty = CStr(reader.Item(0))
-                    cbmonth.Items.Add(ghty)
+                    cbmonth.Items.Add(CStr(reader.Item(0)))
                 Loop
                 connection.Close()
             End Using
