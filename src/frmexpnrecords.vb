@@ -111,22 +111,18 @@ Public Class frmexpnrecords
                 ' ignored. Only the month is a parameter; the year is put into the SQL text as an
                 ' Integer.
                 cmd.Parameters.AddWithValue("@month_fill", month_fill)
-                Using ad = New OleDbDataAdapter(cmd)
-                    Using ds = New DataSet()
-                        connection.Open()
-                        reader = cmd.ExecuteReader()
-                        year_fee_drop.Items.Clear()
-                        Do While reader.Read()
-                            If reader.IsDBNull(0) Then
-                                Label4.Text = "No submit fee for this Month."
-                            Else
-                                Label4.Text = "Total submit fee of your choosen month is " & reader.Item(0) & " Rs."
-                            End If
+                connection.Open()
+                reader = cmd.ExecuteReader()
+                year_fee_drop.Items.Clear()
+                Do While reader.Read()
+                    If reader.IsDBNull(0) Then
+                        Label4.Text = "No submit fee for this Month."
+                    Else
+                        Label4.Text = "Total submit fee of your choosen month is " & reader.Item(0) & " Rs."
+                    End If
 
-                        Loop
-                        connection.Close()
-                    End Using
-                End Using
+                Loop
+                connection.Close()
             End Using
         End Using
     End Sub
@@ -146,21 +142,17 @@ Public Class frmexpnrecords
             Using cmd = New OleDbCommand(query, connection)
                 cmd.CommandType = CommandType.Text
                 cmd.Parameters.AddWithValue("@month_fill", month_fill)
-                Using ad = New OleDbDataAdapter(cmd)
-                    Using ds = New DataSet()
-                        connection.Open()
-                        reader = cmd.ExecuteReader()
-                        year_fee_drop.Items.Clear()
-                        Do While reader.Read()
-                            If reader.IsDBNull(0) Then
-                                Label5.Text = "No expendature for this Month."
-                            Else
-                                Label5.Text = "Total expendature of your choosen month is " & reader.Item(0) & " Rs."
-                            End If
-                        Loop
-                        connection.Close()
-                    End Using
-                End Using
+                connection.Open()
+                reader = cmd.ExecuteReader()
+                year_fee_drop.Items.Clear()
+                Do While reader.Read()
+                    If reader.IsDBNull(0) Then
+                        Label5.Text = "No expendature for this Month."
+                    Else
+                        Label5.Text = "Total expendature of your choosen month is " & reader.Item(0) & " Rs."
+                    End If
+                Loop
+                connection.Close()
             End Using
         End Using
     End Sub
